@@ -408,6 +408,8 @@ Public Class Core
 
     Friend Function H0000_GetFolderName(ByVal sDir As String) As String
 
+        sDir = sDir.Replace("/", "\")
+
         If sDir.EndsWith("\") Then
             sDir = sDir.TrimEnd("\"c)
         End If
@@ -417,6 +419,7 @@ Public Class Core
         Dim intNumb1 As Long = InStrRev(sDir, "\", , CompareMethod.Binary)
         Dim intNumb2 As Long = InStrRev(sDir, "\", intNumb1, CompareMethod.Binary)
 
+        ' Slashes were turned into backslashes above, so a Mono path such as /in/123 works too.
         ' Mid takes at most intNumb2 - 1 characters after the last backslash. For C:\in\123, both
         ' positions are 6, so Mid(s, 7, 5) returns 123.
         H0000_GetFolderName = Mid(sDir, intNumb1 + 1, intNumb2 - 1)
@@ -1019,12 +1022,12 @@ Public Class Core
     End Function
 
     ''' <summary>
-    ''' The trailing backslash added to the base keeps C:\out2\x from counting as inside C:\out.
+    ''' The trailing separator added to the base keeps C:\out2\x from counting as inside C:\out.
     ''' GetFullPath resolves ".." and resolves relative paths against the process's current
     ''' directory.
     ''' </summary>
     Private Function H0000_IsInsideDirectory(ByVal strBaseDirectory As String, ByVal strPath As String) As Boolean
-        Dim strBaseFullPath As String = Path.GetFullPath(strBaseDirectory).TrimEnd("\"c, "/"c) & "\"
+        Dim strBaseFullPath As String = Path.GetFullPath(strBaseDirectory).TrimEnd("\"c, "/"c) & Path.DirectorySeparatorChar
         Dim strFullPath As String = Path.GetFullPath(strPath)
         Return strFullPath.StartsWith(strBaseFullPath, StringComparison.OrdinalIgnoreCase)
     End Function
@@ -1659,8 +1662,8 @@ Public Class Core
 
     ''' <summary>
     ''' Builds one audio entry per .txt file under OutboxRemote. AudioID is the file name without
-    ''' its extension. DocumentID is the folder path minus OutboxRemote, with every backslash
-    ''' removed: C:\out\42\X.txt gives ID 42 and path 42\X.wav, and a nested folder a\b gives ab.
+    ''' its extension. DocumentID is the folder path minus OutboxRemote, with every backslash and
+    ''' slash removed: C:\out\42\X.txt gives ID 42 and path 42\X.wav, and a nested folder a\b gives ab.
     ''' Files sitting directly in OutboxRemote have an empty ID and are skipped. Returns Nothing
     ''' when the folder is missing, holds no .txt files, or any step throws. blnFilesExist is True
     ''' even if every file was skipped, and it is left unchanged on the exception path.
@@ -1697,7 +1700,7 @@ Public Class Core
                             'Get DocumentID
                             Dim strDocumentID As String = ""
                             Try
-                                strDocumentID = strDirectoryTextFile.Replace(OutboxRemote, "").Replace("\", "")
+                                strDocumentID = strDirectoryTextFile.Replace(OutboxRemote, "").Replace("\", "").Replace("/", "")
                                 strLog = strLog & "strDocumentID: " & strDocumentID & " :: "
                                 If strDocumentID.Length = 0 Then
                                     Throw New Exception("strDocumentID is blank.  Log: " & strLog)

@@ -22,6 +22,15 @@ Public Class TestFolder
         Return strFullPath
     End Function
 
+    ''' <summary>
+    ''' Sets a file's times into the past. Mono takes the older of a file's change and write times
+    ''' as its creation time, so the write time is set too.
+    ''' </summary>
+    Public Shared Sub SetAge(ByVal strFullPath As String, ByVal intDays As Integer)
+        File.SetCreationTime(strFullPath, Date.Now.AddDays(-intDays))
+        File.SetLastWriteTime(strFullPath, Date.Now.AddDays(-intDays))
+    End Sub
+
     Public Sub Dispose() Implements IDisposable.Dispose
         If Directory.Exists(Path) Then Directory.Delete(Path, True)
     End Sub
