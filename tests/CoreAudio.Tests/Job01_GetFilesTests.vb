@@ -42,8 +42,8 @@ Public Class Job01_GetFilesTests
 
         Assert.True(blnResult, m_strErrorMessage)
         Assert.Equal("0", m_strErrorStatus)
-        Assert.Equal("Complex tear of the medial meniscus.", File.ReadAllText(Path.Combine(m_objLocal.Path, StandIn.DOCUMENT_ID, StandIn.AUDIO_ID_1 & ".txt")))
-        Assert.Equal("Follow up in two weeks.", File.ReadAllText(Path.Combine(m_objLocal.Path, StandIn.DOCUMENT_ID, StandIn.AUDIO_ID_2 & ".txt")))
+        Assert.Equal(StandIn.TRANSCRIPT_1, File.ReadAllText(Path.Combine(m_objLocal.Path, StandIn.DOCUMENT_ID, StandIn.AUDIO_ID_1 & ".txt")))
+        Assert.Equal(StandIn.TRANSCRIPT_2, File.ReadAllText(Path.Combine(m_objLocal.Path, StandIn.DOCUMENT_ID, StandIn.AUDIO_ID_2 & ".txt")))
         Dim xmlAudioFiles As New XmlDocument
         xmlAudioFiles.LoadXml(m_strAudioFiles)
         Assert.Equal("AudioFiles", xmlAudioFiles.DocumentElement.LocalName)

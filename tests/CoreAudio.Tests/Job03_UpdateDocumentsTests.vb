@@ -24,8 +24,8 @@ Public Class Job03_UpdateDocumentsTests
     ''' The AudioFiles of transcripts in a local outbox, as the caller builds them.
     ''' </summary>
     Private Function Transcripts(ByVal strDocumentID As String) As xAudioFilesAudioFiles
-        m_objLocal.WriteFile("outbox/" & strDocumentID & "/" & StandIn.AUDIO_ID_1 & ".txt", "Complex tear of the medial meniscus.")
-        m_objLocal.WriteFile("outbox/" & strDocumentID & "/" & StandIn.AUDIO_ID_2 & ".txt", "Follow up in two weeks.")
+        m_objLocal.WriteFile("outbox/" & strDocumentID & "/" & StandIn.AUDIO_ID_1 & ".txt", StandIn.TRANSCRIPT_1)
+        m_objLocal.WriteFile("outbox/" & strDocumentID & "/" & StandIn.AUDIO_ID_2 & ".txt", StandIn.TRANSCRIPT_2)
         Dim strLog As String = "", blnFilesExist As Boolean = False
         Return m_objCore.F00150_GetFiles_Server_Remote_CreateAudioFilesXMLFromRemoteOutbox(Path.Combine(m_objLocal.Path, "outbox"), strLog, blnFilesExist, m_strErrorMessage)
     End Function
@@ -48,11 +48,11 @@ Public Class Job03_UpdateDocumentsTests
         nsmgr.AddNamespace("Inline", "http://www.solratra.org/Schema/Medical/Surgery/OperativeNote/Test01/BuildingBlocks/Inline/01/")
         nsmgr.AddNamespace("SignatureBlock", "http://www.solratra.org/Schema/Medical/Surgery/OperativeNote/Test01/BuildingBlocks/SignatureBlock/01/")
         Dim xmlFirst As XmlElement = xmlNote.SelectSingleNode("//Inline:Object[@ObjectName='" & StandIn.AUDIO_ID_1 & "']", nsmgr)
-        Assert.Equal("Complex tear of the medial meniscus.", xmlFirst.InnerText)
+        Assert.Equal(StandIn.TRANSCRIPT_1, xmlFirst.InnerText)
         Assert.Equal("true", xmlFirst.GetAttribute("Transcribed"))
         Assert.Equal("Play Audio", xmlFirst.GetAttribute("Alias"))
         Assert.False(xmlFirst.HasAttribute("Class"))
-        Assert.Equal("Follow up in two weeks.", xmlNote.SelectSingleNode("//Inline:Object[@ObjectName='" & StandIn.AUDIO_ID_2 & "']", nsmgr).InnerText)
+        Assert.Equal(StandIn.TRANSCRIPT_2, xmlNote.SelectSingleNode("//Inline:Object[@ObjectName='" & StandIn.AUDIO_ID_2 & "']", nsmgr).InnerText)
         Assert.Matches("^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d $", xmlNote.SelectSingleNode("//SignatureBlock:SignatureBlock[2]/SignatureBlock:Date", nsmgr).InnerText)
         Assert.Equal("Terry Transcriber", xmlNote.SelectSingleNode("//SignatureBlock:SignatureBlock[2]/SignatureBlock:Transcriber", nsmgr).InnerText)
 

@@ -11,6 +11,8 @@ Public Class StandIn
     Public Const DOCUMENT_ID As String = "1001"
     Public Const AUDIO_ID_1 As String = "Draledor_CynoRia_Orthopedics_Knee_Left_2026_12_01_09_30_00"
     Public Const AUDIO_ID_2 As String = "Draledor_CynoRia_Orthopedics_Knee_Left_2026_12_01_09_42_10"
+    Public Const TRANSCRIPT_1 As String = "Complex tear of the medial meniscus."
+    Public Const TRANSCRIPT_2 As String = "Follow up in two weeks."
 
     ''' <summary>
     ''' An operative note with two dictated audio objects not yet transcribed.
@@ -32,8 +34,8 @@ Public Class StandIn
     ''' </summary>
     Public Sub New()
         Data.WriteFile("EMR/" & DOCUMENT_ID & ".xml", NOTE)
-        Data.WriteFile("Audio/Outbox/" & DOCUMENT_ID & "/" & AUDIO_ID_1 & ".txt", "Complex tear of the medial meniscus.")
-        Data.WriteFile("Audio/Outbox/" & DOCUMENT_ID & "/" & AUDIO_ID_2 & ".txt", "Follow up in two weeks.")
+        Data.WriteFile("Audio/Outbox/" & DOCUMENT_ID & "/" & AUDIO_ID_1 & ".txt", TRANSCRIPT_1)
+        Data.WriteFile("Audio/Outbox/" & DOCUMENT_ID & "/" & AUDIO_ID_2 & ".txt", TRANSCRIPT_2)
         Dim objListener As TcpListener = Listener()
         Dim intPort As Integer = CType(objListener.LocalEndpoint, IPEndPoint).Port
         objListener.Stop()
