@@ -177,7 +177,7 @@ Public Class Core
                                 ' transcription line. The upload sends has-audio "true",
                                 ' transcription "true", signature "false" and active "true".
                                 ' Date.Now.ToString uses the current culture's format.
-                                Dim xResponseEMRFromUpdate As solraTra.Medical_Surgery_OperativeNote_EMR_01_RR_01_ResponseResponse.xResponseResponse = UpdateXMLDocument(strDocumentID, "", "Operative Note", strDocumentCategory, "Operative Note", "", strProcedure, "", "", strXMLDocumentAsText, "xON", "true", "true", True, "false", "true", strInstance, Date.Now.ToString, strTranscriptionist, strRunMode, strServerURL)
+                                Dim xResponseEMRFromUpdate As solraTra.Medical_Surgery_OperativeNote_EMR_01_RR_01_ResponseResponse.xResponseResponse = UpdateXMLDocument(strDocumentID, "Operative Note", "Operative Note", "", strDocumentCategory, "", "", strProcedure, "", strXMLDocumentAsText, "xON", "true", "true", True, "false", "true", strInstance, Date.Now.ToString, strTranscriptionist, strRunMode, strServerURL)
                                 strErrorMessageWebService = xResponseEMRFromUpdate.eEMR.eUpdateDocument.eErrorMessage.vString
 
                             Catch ex As Exception
@@ -420,9 +420,8 @@ Public Class Core
         Dim intNumb2 As Long = InStrRev(sDir, "\", intNumb1, CompareMethod.Binary)
 
         ' Slashes were turned into backslashes above, so a Mono path such as /in/123 works too.
-        ' Mid takes at most intNumb2 - 1 characters after the last backslash. For C:\in\123, both
-        ' positions are 6, so Mid(s, 7, 5) returns 123.
-        H0000_GetFolderName = Mid(sDir, intNumb1 + 1, intNumb2 - 1)
+        ' Mid takes everything after the last backslash: for C:\in\123, Mid(s, 7) returns 123.
+        H0000_GetFolderName = Mid(sDir, intNumb1 + 1)
 
     End Function
 
@@ -682,7 +681,7 @@ Public Class Core
 
                 'Base64Encode
                 Using fsTempFile As FileStream = New FileStream(strTempFile, FileMode.Open, FileAccess.Read)
-                    Dim bytes(fsTempFile.Length) As Byte
+                    Dim bytes(fsTempFile.Length - 1) As Byte
                     fsTempFile.Read(bytes, 0, Convert.ToInt32(fsTempFile.Length))
                     strBase64 = Convert.ToBase64String(bytes)
                     fsTempFile.Close()
@@ -916,7 +915,7 @@ Public Class Core
                         .eIsModifiedByTranscriptionist.vBoolean = True
 
                     Else
-                        .eIsModifiedByTranscriptionist.vBoolean = True
+                        .eIsModifiedByTranscriptionist.vBoolean = False
                     End If
 
 

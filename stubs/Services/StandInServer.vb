@@ -1,6 +1,7 @@
 ' Stand-in for the EMR and Audio SOAP services that CoreAudio's wEMR and wAudio call. It serves
 ' both on one port, at /wEMR.asmx and /wAudio.asmx, over a data folder:
 '   EMR\<DocumentID>.xml                     each operative note, as plain XML
+'   EMR\<DocumentID>.update.xml              the last UpdateDocument request for it
 '   Audio\Outbox\<DocumentID>\<AudioID>.txt  the transcripts
 ' It serves EMR GetDocument and UpdateDocument and Audio GetFiles, doing their work with CoreAudio's
 ' own code; any other operation gets a SOAP fault.
@@ -116,13 +117,15 @@ Public Class StandInServer
     End Sub
 
     ''' <summary>
-    ''' Decodes the uploaded note and saves it over the stored one.
+    ''' Decodes the uploaded note and saves it over the stored one, and keeps the request beside
+    ''' it, named after the document ID with the extension .update.xml.
     ''' </summary>
     Private Sub UpdateDocument(ByVal xmlOperation As XmlElement, ByVal xmlResult As XmlElement)
         Dim strDocumentID As String = Field(xmlOperation, "DocumentID")
         Add(xmlResult, "DocumentID", strDocumentID)
         If File.Exists(NotePath(strDocumentID)) Then
             m_objCore.H0000_LoadBase64xONDocument(Field(xmlOperation, "Document")).Save(NotePath(strDocumentID))
+            File.WriteAllText(Path.ChangeExtension(NotePath(strDocumentID), ".update.xml"), xmlOperation.OuterXml)
             Status(xmlResult, "0", "")
         Else
             Status(xmlResult, "1", "DocumentID " & strDocumentID & " is not known.")

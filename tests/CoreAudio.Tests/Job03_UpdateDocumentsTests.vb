@@ -55,6 +55,9 @@ Public Class Job03_UpdateDocumentsTests
         Assert.Equal(StandIn.TRANSCRIPT_2, xmlNote.SelectSingleNode("//Inline:Object[@ObjectName='" & StandIn.AUDIO_ID_2 & "']", nsmgr).InnerText)
         Assert.Matches("^\d{4}-\d\d-\d\d \d\d:\d\d:\d\d $", xmlNote.SelectSingleNode("//SignatureBlock:SignatureBlock[2]/SignatureBlock:Date", nsmgr).InnerText)
         Assert.Equal("Terry Transcriber", xmlNote.SelectSingleNode("//SignatureBlock:SignatureBlock[2]/SignatureBlock:Transcriber", nsmgr).InnerText)
+        Dim xmlUpdate As New XmlDocument
+        xmlUpdate.Load(Path.Combine(m_objStandIn.Data.Path, "EMR", StandIn.DOCUMENT_ID & ".update.xml"))
+        Assert.Equal({"Orthopedics", "Left Knee", ""}, {"DocumentCategory", "Procedure", "PatientName"}.Select(Function(s) xmlUpdate.SelectSingleNode("//*[local-name()='" & s & "']").InnerText))
 
         Dim strMerged As String = StoredNote()
         Assert.True(UpdateDocuments(xAudioFiles))

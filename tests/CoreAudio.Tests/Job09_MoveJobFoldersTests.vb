@@ -63,6 +63,23 @@ Public Class Job09_MoveJobFoldersTests
     End Sub
 
     <Fact>
+    Public Sub AFolderListFindsAnIDLongerThanTheSourcePath()
+        Using folder As New TestFolder
+            Source(folder, "2026120101")
+            Dim arrFoldersToMove As New ArrayList From {New String() {"Draledor", "2026120101", "true"}}
+            Dim strLog As String = "", strCurrentDirectory As String = Environment.CurrentDirectory
+            Environment.CurrentDirectory = folder.Path
+            Try
+                Call New CoreAudio.Core().F0030_CoreAudio_MoveFiles("source", "destination", strLog, Nothing, 0, arrFoldersToMove)
+            Finally
+                Environment.CurrentDirectory = strCurrentDirectory
+            End Try
+
+            Assert.True(File.Exists(Path.Combine(folder.Path, "destination", "2026120101", "sub", "2026120101.txt")))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AMissingSourceThrows()
         Using folder As New TestFolder
             Dim strLog As String = ""
