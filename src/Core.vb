@@ -417,7 +417,6 @@ Public Class Core
         sDir = sDir.Replace("\\", "\")
 
         Dim intNumb1 As Long = InStrRev(sDir, "\", , CompareMethod.Binary)
-        Dim intNumb2 As Long = InStrRev(sDir, "\", intNumb1, CompareMethod.Binary)
 
         ' Slashes were turned into backslashes above, so a Mono path such as /in/123 works too.
         ' Mid takes everything after the last backslash: for C:\in\123, Mid(s, 7) returns 123.
