@@ -357,7 +357,7 @@ Public Class Core
                     If H0000_NewAudioFormat(strAudioID, intCount) = False Then
                         strInstance = "Draledor"
                     Else
-                        strInstance = strAudioID.Split("_")(0).ToString
+                        strInstance = strAudioID.Split("_")(0)
                     End If
 
                     If dicReturn.ContainsKey(strDocumentID) = False Then
@@ -384,7 +384,7 @@ Public Class Core
     ''' identifier gives 0 and False.
     ''' </summary>
     Friend Function H0000_NewAudioFormat(ByVal strFileIdentiifer As String, ByRef intCount As Integer) As Boolean
-        Dim strProcedureName As String = System.Reflection.MethodBase.GetCurrentMethod().Name.ToString.Replace("()", "").ToString
+        Dim strProcedureName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
             intCount = strFileIdentiifer.Split("_").Length - 1
             'Example: DraledorF00151_GetFiles_Server_Remote_AddAudioFile
@@ -432,7 +432,7 @@ Public Class Core
     ''' </summary>
     Friend Function H0000_ProcessDocument(ByVal strDocumentID As String, ByVal arrDocuments As ArrayList, ByRef strErrorMessage As String) As Boolean
         'This will parse array built from ini based on folder structure that identifies document as being an operative note
-        Dim strProcedureName As String = System.Reflection.MethodBase.GetCurrentMethod().Name.ToString.Replace("()", "").ToString
+        Dim strProcedureName As String = System.Reflection.MethodBase.GetCurrentMethod().Name
         Try
             For Each arrDocument() As String In arrDocuments
                 Dim strInstance As String = arrDocument(0)
@@ -590,7 +590,7 @@ Public Class Core
 
             Dim intLen As Integer = ByteArray.Length
 
-            Dim ByteArrayFixed(intLen + 1 - 1) As Byte
+            Dim ByteArrayFixed(intLen) As Byte
             Dim counter As Integer = 0
             Dim cc As Integer = 0
 
@@ -1924,7 +1924,7 @@ Public Class Core
 
         Try
             If String.IsNullOrEmpty(AudioDuration) Then
-                Return "0"
+                Return 0
             ElseIf AudioDuration.Contains(":") Then
                 Dim intMinutes As Integer = AudioDuration.Split(":")(0)
                 Dim intSeconds As Integer = AudioDuration.Split(":")(1)
@@ -2037,7 +2037,7 @@ Public Class Core
                             Dim TextFileName As String = Path.GetFileNameWithoutExtension(strFile) 'Get File Name with Out extension
                             Dim OutboxDirectory As String = Path.GetDirectoryName(strFile).Replace(InboxLocalDirectory, OutboxLocalDirectory) 'Get directory name only
 
-                            If Not System.IO.Directory.Exists((OutboxDirectory)) Then
+                            If Not System.IO.Directory.Exists(OutboxDirectory) Then
                                 System.IO.Directory.CreateDirectory(OutboxDirectory)
                             End If
                             Dim textFilePath As String = OutboxDirectory & "\" + TextFileName + ".txt"
