@@ -416,11 +416,11 @@ Public Class Core
 
         sDir = sDir.Replace("\\", "\")
 
-        Dim intNumb1 As Long = InStrRev(sDir, "\", , CompareMethod.Binary)
+        Dim intLastBackslash As Long = InStrRev(sDir, "\", , CompareMethod.Binary)
 
         ' Slashes were turned into backslashes above, so a Mono path such as /in/123 works too.
         ' Mid takes everything after the last backslash: for C:\in\123, Mid(s, 7) returns 123.
-        H0000_GetFolderName = Mid(sDir, intNumb1 + 1)
+        H0000_GetFolderName = Mid(sDir, intLastBackslash + 1)
 
     End Function
 
@@ -715,19 +715,19 @@ Public Class Core
             'Read the data from the string and write compressed data to the in-memory stream.
             Dim ArrayData As Byte() = New Byte(8191) {}
             Dim intMaxSize As Integer = ArrayData.Length - 1
-            Dim m_CL As Integer
+            Dim intBytesRead As Integer
             Dim MemoryStream As New System.IO.MemoryStream()
             Dim Compression As New System.IO.Compression.DeflateStream(MemoryStream, System.IO.Compression.CompressionMode.Compress, True)
             Using io As System.IO.Stream = New System.IO.MemoryStream(System.Text.Encoding.UTF8.GetBytes(strInputText))
                 ' Reads at most 8191 bytes at a time into the 8192-byte buffer. The loop ends when
                 ' Read returns 0, after one zero-length Write.
-                m_CL = io.Read(ArrayData, 0, intMaxSize)
+                intBytesRead = io.Read(ArrayData, 0, intMaxSize)
                 ' Compressing data here.
-                Compression.Write(ArrayData, 0, m_CL)
-                While m_CL > 0
+                Compression.Write(ArrayData, 0, intBytesRead)
+                While intBytesRead > 0
                     ' Compressing data here.
-                    m_CL = io.Read(ArrayData, 0, intMaxSize)
-                    Compression.Write(ArrayData, 0, m_CL)
+                    intBytesRead = io.Read(ArrayData, 0, intMaxSize)
+                    Compression.Write(ArrayData, 0, intBytesRead)
                 End While
             End Using
 
@@ -740,7 +740,7 @@ Public Class Core
             Compression = Nothing
 
             'randomize
-            Dim intRandom As New Random
+            Dim objRandom As New Random
 
             'Set Byte Sizes
             Dim intAsc_CL As Int16 = 128
@@ -754,20 +754,20 @@ Public Class Core
             MemoryStream.Position = 0
             Using fs As Stream = New FileStream(strFilePath, FileMode.Create, FileAccess.ReadWrite)
                 ' Read a chunk of bytes.
-                m_CL = MemoryStream.Read(ByteArray, 0, intByteSize)
+                intBytesRead = MemoryStream.Read(ByteArray, 0, intByteSize)
                 Dim Buffer() As Byte = New Byte(2) {}
-                While m_CL > 0
+                While intBytesRead > 0
                     ' Write the chunk into the output stream.
-                    fs.Write(ByteArray, 0, m_CL)
+                    fs.Write(ByteArray, 0, intBytesRead)
                     ' Read the next chunk.
-                    m_CL = MemoryStream.Read(ByteArray, 0, intByteSize)
-                    If m_CL > 0 Then
+                    intBytesRead = MemoryStream.Read(ByteArray, 0, intByteSize)
+                    If intBytesRead > 0 Then
                         ' Random.Next excludes its upper bound, so filler bytes fall between 128
                         ' and 254. Filler is written only when another chunk follows, which is
                         ' what the decoder expects.
-                        Buffer(0) = Convert.ToByte(intRandom.Next(intAsc_CL, intAsc_CH))
-                        Buffer(1) = Convert.ToByte(intRandom.Next(intAsc_CL, intAsc_CH))
-                        Buffer(2) = Convert.ToByte(intRandom.Next(intAsc_CL, intAsc_CH))
+                        Buffer(0) = Convert.ToByte(objRandom.Next(intAsc_CL, intAsc_CH))
+                        Buffer(1) = Convert.ToByte(objRandom.Next(intAsc_CL, intAsc_CH))
+                        Buffer(2) = Convert.ToByte(objRandom.Next(intAsc_CL, intAsc_CH))
                         fs.Write(Buffer, 0, Buffer.Length)
                     End If
                 End While
@@ -788,10 +788,10 @@ Public Class Core
 
         Try
             ' Convert Base64 String to byte[]
-            Dim imageBytes As Byte() = System.Convert.FromBase64String(stringInBase64)
+            Dim audioBytes As Byte() = System.Convert.FromBase64String(stringInBase64)
 
             ' Write byte[] to file
-            File.WriteAllBytes(FilePathToSave, imageBytes)
+            File.WriteAllBytes(FilePathToSave, audioBytes)
 
 
         Catch ex As Exception
