@@ -475,7 +475,7 @@ Public Class Core
             Return False
         End Try
     End Function
-#Region "Get Files - M-AU-005 & S-AU-002 & S-AU-003"
+#Region "Get Files"
     ''' <summary>
     ''' Appends one entry to xAudioFiles, or does nothing when xAudioFiles is Nothing.
     ''' strAudioFileNameWithExtension goes into eFile.
@@ -1352,7 +1352,7 @@ Public Class Core
 
 #End Region
 
-#Region "Move Files - M-AU-006"
+#Region "Move Files"
 
     ''' <summary>
     ''' Moves the files of each job folder (each direct subfolder of SourceDirectory) to the same
